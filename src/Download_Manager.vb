@@ -196,7 +196,7 @@ Public Class Download_Manager
                 errorfixdownload()
                 Exit Sub
             End If
-            ' This compares the file with the Content-Length from a HEAD request to the page link.
+            ' This compares the file with the Content-Length from a HEAD request to the file link.
             ' When that header is absent the length is -1, and this check then never fails.
             If newFile.Length < getdownloadsize() Then
                 errorfixdownload()
@@ -307,7 +307,7 @@ Public Class Download_Manager
             MsgBox("there is an error, we are trying to restart download")
         End If
         Try
-            WebBrowser1.Navigate(link)
+            WebBrowser1.Navigate(zippy)
         Catch ex As Exception
 
         End Try
@@ -358,7 +358,9 @@ Public Class Download_Manager
     End Sub
     Sub download()
         Dim transfer As String = CStr(zippy)
-        link = transfer
+        ' The file's address is the page link up to ".com" followed by the href of dlbutton, as in
+        ' Download_Check.loadfile.
+        link = transfer.Substring(0, transfer.IndexOf(".com")).Trim & ".com" & WebBrowser1.Document.GetElementById("dlbutton").GetAttribute("href")
         ' Every element named "description" overwrites estensione, so the last one wins. If there
         ' is none, the previous file name is kept.
         For Each item As HtmlElement In WebBrowser1.Document.All.GetElementsByName("description")
