@@ -9,7 +9,10 @@ port=${PORT:-8642}
 data=stubs/data
 dotnet build src/VectorSOLLAFEN.vbproj -nologo -v q
 dotnet build stubs/Server/Server.vbproj -nologo -v q -o build/server
-if [ "$mode" = test ]; then dotnet build tests/Tests.vbproj -nologo -v q -o build/tests; fi
+if [ "$mode" = test ]; then
+  dotnet build tests/Tests.vbproj -nologo -v q -o build/tests
+  cp ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48/* build/tests/
+fi
 # The files behind the sample page links, 1 to 3 MB each: made here, not kept in git.
 cat "$data"/www.catalog.example/app/scelte/*/link.txt | cut -d/ -f5 | while read -r id; do
   mkdir -p "$data/files.example.com/d/$id"
@@ -27,9 +30,9 @@ trap 'kill $pids 2>/dev/null' EXIT
 export http_proxy=http://127.0.0.1:$port MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit CATALOG_DATA=$PWD/$data
 sleep 1
 if [ "$mode" = test ]; then
-  runner=$(ls -d ~/.nuget/packages/xunit.runner.console/2.9.3/tools/net48)
   set +e
-  mono "$runner/xunit.console.exe" build/tests/Tests.dll -noappdomain -parallel none | tee build/tests.log
+  # The runner sits beside the tests, so that the program's folder (Application.StartupPath) is build/tests.
+  mono build/tests/xunit.console.exe build/tests/Tests.dll -noappdomain -parallel none | tee build/tests.log
   rc=${PIPESTATUS[0]}
   sed -n 's/.*Total: \([0-9]*\), Errors: \([0-9]*\), Failed: \([0-9]*\), Skipped: \([0-9]*\).*/\1 \2 \3 \4/p' build/tests.log | tail -1 |
     { read -r t e f s; echo "tests: $((t - e - f - s)) passed, $((e + f)) failed"; }

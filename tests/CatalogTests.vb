@@ -1,0 +1,108 @@
+Imports System.Reflection
+
+''' <summary>The main window, the genre list, a genre and its items, against the stand-in catalog.</summary>
+Public Class CatalogTests
+    Private ReadOnly genres As String() = File.ReadAllLines(Path.Combine(Data, "catalog.example", "lists", "genrs", "tutto.txt"))
+    Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
+
+    Private Shared Function Names(panel As Control) As List(Of String)
+        Return panel.Controls.Cast(Of Control).Select(Function(c) c.Name).ToList()
+    End Function
+
+    ''' <summary>Shows Forms.Form1 and waits for one tile per genre of the catalog.</summary>
+    Private Function GenreList() As genrs
+        Remove("genrs.txt")
+        Forms.Form1.Show()
+        Dim list As genrs = Forms.Form1.FlowLayoutgenrs.Controls.OfType(Of genrs).Single()
+        Assert.True(Until(Function() list.FlowLayoutPanel1.Controls.Count = genres.Length))
+        Return list
+    End Function
+
+    <Fact>
+    Sub StartFormShowsTheGenreList()
+        Run(Sub()
+                Dim app As Object = Vector_SOLLAFEN.My.MyProject.Application
+                app.GetType().GetMethod("OnCreateMainForm", Hidden).Invoke(app, Nothing)
+                Dim main As Form = CType(app.GetType().GetProperty("MainForm", Hidden).GetValue(app), Form)
+                Assert.Same(Forms.Form1, main)
+                Remove("genrs.txt")
+                main.Show()
+                Assert.True(Forms.Form1.FlowLayoutgenrs.Visible)
+                Dim list As genrs = Assert.IsType(Of genrs)(Forms.Form1.FlowLayoutgenrs.Controls.Cast(Of Control).Single())
+                Assert.True(Until(Function() list.FlowLayoutPanel1.Controls.Count = genres.Length))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub GenreListMakesOneTilePerGenreInCatalogOrder()
+        Run(Sub()
+                Dim list As genrs = GenreList()
+                Assert.Equal(genres, Names(list.FlowLayoutPanel1))
+                Assert.All(list.FlowLayoutPanel1.Controls.Cast(Of Control), Sub(c) Assert.IsType(Of Genere)(c))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub CachedListIsReadThenUpdatedByTheDownloadWithoutDoubles()
+        Run(Sub()
+                File.WriteAllLines(Local("genrs.txt"), {genres(1)})
+                Forms.Form1.Show()
+                Dim list As genrs = Forms.Form1.FlowLayoutgenrs.Controls.OfType(Of genrs).Single()
+                Assert.True(Until(Function() list.ListBox1.Items.Count = 1 + genres.Length AndAlso Not list.Timer1.Enabled))
+                Assert.Equal(genres.Length, list.FlowLayoutPanel1.Controls.Count)
+                Assert.Equal(genres.OrderBy(Function(g) g), Names(list.FlowLayoutPanel1).OrderBy(Function(g) g))
+                Assert.Equal(genres, File.ReadAllLines(Local("genrs.txt")))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub GenreTileShowsCatalogNameAndColourOnAlternatingSides()
+        Run(Sub()
+                Dim tiles As List(Of Genere) = GenreList().FlowLayoutPanel1.Controls.Cast(Of Genere).ToList()
+                For Each tile As Genere In tiles.Take(2)
+                    Dim folder As String = Path.Combine(Data, "catalog.example", "genrs", tile.Name)
+                    Assert.Equal(File.ReadAllText(Path.Combine(folder, "nome.txt")), tile.Label1.Text)
+                    Dim colour As Color = ColorTranslator.FromHtml(File.ReadAllText(Path.Combine(folder, "colore.txt")).Trim())
+                    Dim panel = tile.BunifuGradientPanel1
+                    Assert.Contains(colour.ToArgb(), {panel.GradientTopLeft.ToArgb(), panel.GradientTopRight.ToArgb()})
+                Next
+                Assert.NotEqual(tiles(0).BunifuGradientPanel1.GradientTopLeft.ToArgb(), tiles(1).BunifuGradientPanel1.GradientTopLeft.ToArgb())
+                Assert.NotEqual(tiles(0).BunifuGradientPanel1.GradientTopRight.ToArgb(), tiles(1).BunifuGradientPanel1.GradientTopRight.ToArgb())
+            End Sub)
+    End Sub
+
+    ''' <summary>Clicks the genre with seven items and waits for its first tiles.</summary>
+    Private Function OpenGenre(list As genrs) As Generescelto
+        Dim rock As Genere = list.FlowLayoutPanel1.Controls.Cast(Of Genere).First(Function(g) g.Name = "Rock")
+        Click(rock.Label1)
+        Dim chosen As Generescelto = Forms.Form1.FlowLayoutgenerescelto.Controls.OfType(Of Generescelto).Single()
+        Assert.True(Until(Function() chosen.FlowLayoutPanel1.Controls.Count > 0))
+        Return chosen
+    End Function
+
+    <Fact>
+    Sub ChosenGenreShowsFiveItemsThenLoadMoreTheRestThenNothing()
+        Run(Sub()
+                Dim chosen As Generescelto = OpenGenre(GenreList())
+                Dim items As String() = File.ReadAllLines(Path.Combine(Data, "www.catalog.example", "app", "genrs", "Rock", "tutto.txt"))
+                Assert.True(Forms.Form1.FlowLayoutgenerescelto.Visible)
+                Assert.False(Forms.Form1.FlowLayoutgenrs.Visible)
+                Assert.Equal(items.Take(5), Names(chosen.FlowLayoutPanel1))
+                Click(chosen.BunifuFlatButton1)
+                Assert.Equal(items, Names(chosen.FlowLayoutPanel1))
+                Assert.IsType(Of scelta)(chosen.FlowLayoutPanel1.Controls(6))
+                Click(chosen.BunifuFlatButton1)
+                Assert.Equal({"Nothing to load"}, Messages)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub GenrsButtonBringsTheGenreListBack()
+        Run(Sub()
+                OpenGenre(GenreList())
+                Click(Forms.Form1.BunifuFlatButton1)
+                Assert.True(Forms.Form1.FlowLayoutgenrs.Visible)
+                Assert.False(Forms.Form1.FlowLayoutgenerescelto.Visible)
+            End Sub)
+    End Sub
+End Class

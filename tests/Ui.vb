@@ -1,0 +1,115 @@
+Imports System.Reflection
+Imports System.Runtime.ExceptionServices
+Imports System.Threading
+
+''' <summary>
+''' Runs the tests one after another on one UI thread, as the program runs on one (Mono's WinForms
+''' sends its posted work to the first UI thread), answers the message boxes that the program shows
+''' and keeps their texts. After each test the forms are closed and their default instances cleared.
+''' </summary>
+Module Ui
+    Public Messages As New List(Of String)
+    Public ReadOnly Data As String = Environment.GetEnvironmentVariable("CATALOG_DATA")
+    Private ReadOnly work As New Concurrent.BlockingCollection(Of Action)
+    Private ReadOnly worker As Thread = StartWorker()
+
+    Private Function StartWorker() As Thread
+        Dim thread As New Thread(
+            Sub()
+                For Each job As Action In work.GetConsumingEnumerable()
+                    job()
+                Next
+            End Sub) With {.IsBackground = True}
+        thread.SetApartmentState(ApartmentState.STA)
+        thread.Start()
+        Return thread
+    End Function
+
+    Sub Run(test As Action, Optional answer As Func(Of String, MsgBoxResult) = Nothing)
+        ' As the program's App.config sets it: Genere leaves its answers open.
+        Net.ServicePointManager.DefaultConnectionLimit = 1000
+        Dim failure As ExceptionDispatchInfo = Nothing
+        Dim finished As New ManualResetEventSlim()
+        work.Add(
+            Sub()
+                Messages.Clear()
+                Dim watcher As New Windows.Forms.Timer With {.Interval = 50}
+                AddHandler watcher.Tick, Sub() AnswerBoxes(If(answer, Function(text) MsgBoxResult.No))
+                watcher.Start()
+                Try
+                    test()
+                Catch ex As Exception
+                    failure = ExceptionDispatchInfo.Capture(ex)
+                End Try
+                watcher.Dispose()
+                For Each open As Form In Application.OpenForms.Cast(Of Form).ToArray()
+                    open.Dispose()
+                Next
+                Forms.Form1 = Nothing
+                Forms.Download_Manager = Nothing
+                Forms.Download_Check = Nothing
+                finished.Set()
+            End Sub)
+        finished.Wait()
+        failure?.Throw()
+    End Sub
+
+    Private Sub AnswerBoxes(answer As Func(Of String, MsgBoxResult))
+        For Each box As Form In Application.OpenForms.Cast(Of Form).ToArray()
+            If box.GetType().Name <> "MessageBoxForm" OrElse Not box.Visible Then Continue For
+            Dim text As String = CStr(box.GetType().GetField("msgbox_text", BindingFlags.NonPublic Or BindingFlags.Instance).GetValue(box))
+            Messages.Add(text)
+            box.DialogResult = CType(answer(text), DialogResult)
+        Next
+    End Sub
+
+    ''' <summary>The default instances of the program's forms on this thread, as in Form1.Show().</summary>
+    ReadOnly Property Forms As Vector_SOLLAFEN.My.MyProject.MyForms
+        Get
+            Return Vector_SOLLAFEN.My.MyProject.Forms
+        End Get
+    End Property
+
+    ''' <summary>Lets the program run until the condition holds; False when it does not within the time.</summary>
+    Function Until(condition As Func(Of Boolean), Optional seconds As Integer = 30) As Boolean
+        Dim limit As Date = Now.AddSeconds(seconds)
+        Do Until condition()
+            If Now > limit Then Return False
+            Application.DoEvents()
+            Thread.Sleep(10)
+        Loop
+        Return True
+    End Function
+
+    ''' <summary>Puts a file of the given size on the file host and gives the link of its page.</summary>
+    Function HostFile(id As String, name As String, size As Integer) As String
+        Dim folder As String = Path.Combine(Data, "files.example.com", "d", id)
+        If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Directory.CreateDirectory(folder)
+        Dim bytes(size - 1) As Byte
+        Dim random As New Random(size)
+        random.NextBytes(bytes)
+        File.WriteAllBytes(Path.Combine(folder, name), bytes)
+        Return "http://files.example.com/v/" & id & "/file.html"
+    End Function
+
+    Function HostBytes(id As String, name As String) As Byte()
+        Return File.ReadAllBytes(Path.Combine(Data, "files.example.com", "d", id, name))
+    End Function
+
+    ''' <summary>What a click of the mouse on the control does.</summary>
+    Sub Click(control As Control)
+        control.GetType().GetMethod("OnClick", BindingFlags.NonPublic Or BindingFlags.Instance).Invoke(control, {EventArgs.Empty})
+    End Sub
+
+    ''' <summary>A file in the program's folder.</summary>
+    Function Local(name As String) As String
+        Return Path.Combine(Application.StartupPath, name)
+    End Function
+
+    Sub Remove(ParamArray names As String())
+        For Each name As String In names
+            File.Delete(Local(name))
+        Next
+    End Sub
+End Module
