@@ -5,16 +5,15 @@
 ' behind it. The proxy keeps the handlers added to the interface's events; a member that the object
 ' lacks throws NotImplementedException.
 Imports System.Reflection
-Imports System.Runtime.Remoting
 Imports System.Runtime.Remoting.Activation
 Imports System.Runtime.Remoting.Messaging
 Imports System.Runtime.Remoting.Proxies
 Imports System.Runtime.Remoting.Services
+Imports Mono.WebBrowser
 
 Namespace Mono.WebKit
     Public Class Face
         Inherits RealProxy
-        Implements IRemotingTypeInfo
 
         Private ReadOnly target As Object
         Private ReadOnly handlers As New Dictionary(Of String, [Delegate])
@@ -27,13 +26,6 @@ Namespace Mono.WebKit
         ''' <summary>The object behind a proxy of the interface T.</summary>
         Shared Function Wrap(Of T)(target As Object) As T
             Return CType(New Face(GetType(T), target).GetTransparentProxy(), T)
-        End Function
-
-        Public Property TypeName As String Implements IRemotingTypeInfo.TypeName
-
-        ''' <summary>The proxy of Mono.WebKit.WebBrowser passes for each interface that Mono casts it to.</summary>
-        Public Function CanCastTo(fromType As Type, o As Object) As Boolean Implements IRemotingTypeInfo.CanCastTo
-            Return fromType.IsInterface
         End Function
 
         Sub Raise(name As String, ParamArray args As Object())
@@ -69,14 +61,14 @@ Namespace Mono.WebKit
         End Function
     End Class
 
-    ''' <summary>Makes New Mono.WebKit.WebBrowser give the proxy of a new Engine.</summary>
+    ''' <summary>Makes New Mono.WebKit.WebBrowser give an IWebBrowser: the proxy of a new Engine.</summary>
     <AttributeUsage(AttributeTargets.Class)>
     Public Class FaceAttribute
         Inherits ProxyAttribute
 
         Public Overrides Function CreateInstance(serverType As Type) As MarshalByRefObject
             Dim engine As New Engine()
-            engine.Face = New Face(serverType, engine)
+            engine.Face = New Face(GetType(IWebBrowser), engine)
             Return CType(engine.Face.GetTransparentProxy(), MarshalByRefObject)
         End Function
     End Class
