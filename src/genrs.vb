@@ -54,8 +54,7 @@ Public Class genrs
                 End While
             End While
             For i As Integer = 0 To (ListBox1.Items.Count - 1)
-                ' A name read from the cached file may already have its tile.
-                If ListBox2.Items.Contains(ListBox1.Items(i)) = False And FlowLayoutPanel1.Controls.ContainsKey(ListBox1.Items(i)) = False Then
+                If ListBox2.Items.Contains(ListBox1.Items(i)) = False Then
                     Try
                         ListBox2.Items.Add(ListBox1.Items(i))
                         cont = cont + 1

@@ -43,7 +43,7 @@ Public Class CatalogTests
     End Sub
 
     <Fact>
-    Sub CachedListIsReadThenUpdatedByTheDownloadWithoutDoubles()
+    Sub CachedListIsReadThenReplacedByTheDownload()
         Run(Sub()
                 File.WriteAllLines(Local("genrs.txt"), {genres(1)})
                 Forms.Form1.Show()
@@ -103,6 +103,32 @@ Public Class CatalogTests
                 Click(Forms.Form1.BunifuFlatButton1)
                 Assert.True(Forms.Form1.FlowLayoutgenrs.Visible)
                 Assert.False(Forms.Form1.FlowLayoutgenerescelto.Visible)
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub ItemTileFetchesItsLinksAndOpensTheDownloadManager()
+        Remove("link.txt", "save.txt", "log.txt")
+        Run(Sub()
+                Dim item As scelta = OpenGenre(GenreList()).FlowLayoutPanel1.Controls.OfType(Of scelta).ElementAt(1)
+                Assert.Equal(item.Name, item.Label1.Text)
+                Click(item)
+                Assert.Equal(File.ReadAllText(Path.Combine(Data, "www.catalog.example", "app", "scelte", item.Name, "link.txt")), File.ReadAllText(Local("link.txt")))
+                Assert.True(Forms.Download_Manager.Visible)
+                Assert.True(Until(Function() Messages.Contains("All is done, do you want to check the integrity of the files?")))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub ItemTileOpensNothingWhileADownloadWindowIsOpen()
+        Remove("link.txt")
+        Run(Sub()
+                Dim item As scelta = OpenGenre(GenreList()).FlowLayoutPanel1.Controls.OfType(Of scelta).First()
+                Forms.Download_Manager.open = 1
+                Click(item.Label1)
+                Assert.Equal({"A download window is already open"}, Messages)
+                Assert.False(File.Exists(Local("link.txt")))
+                Assert.False(Forms.Download_Manager.Visible)
             End Sub)
     End Sub
 End Class
