@@ -28,7 +28,7 @@ if [ -z "${DISPLAY:-}" ]; then
 fi
 trap 'kill $pids 2>/dev/null' EXIT
 export http_proxy=http://127.0.0.1:$port MONO_IOMAP=all MONO_BROWSER_ENGINE=webkit CATALOG_DATA=$PWD/$data
-sleep 1
+sleep 2
 if [ "$mode" = test ]; then
   set +e
   # The runner sits beside the tests, so that the program's folder (Application.StartupPath) is build/tests.
