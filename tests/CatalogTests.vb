@@ -9,7 +9,7 @@ Public Class CatalogTests
         Return panel.Controls.Cast(Of Control).Select(Function(c) c.Name).ToList()
     End Function
 
-    ''' <summary>Shows Forms.Form1 and waits for one tile per genre of the catalog.</summary>
+    ''' <summary>Shows Form1 and waits for one tile per genre of the catalog.</summary>
     Private Function GenreList() As genrs
         Remove("genrs.txt")
         Forms.Form1.Show()
@@ -25,11 +25,10 @@ Public Class CatalogTests
                 app.GetType().GetMethod("OnCreateMainForm", Hidden).Invoke(app, Nothing)
                 Dim main As Form = CType(app.GetType().GetProperty("MainForm", Hidden).GetValue(app), Form)
                 Assert.Same(Forms.Form1, main)
-                Remove("genrs.txt")
-                main.Show()
+                GenreList()
+                Assert.True(main.Visible)
                 Assert.True(Forms.Form1.FlowLayoutgenrs.Visible)
-                Dim list As genrs = Assert.IsType(Of genrs)(Forms.Form1.FlowLayoutgenrs.Controls.Cast(Of Control).Single())
-                Assert.True(Until(Function() list.FlowLayoutPanel1.Controls.Count = genres.Length))
+                Assert.IsType(Of genrs)(Forms.Form1.FlowLayoutgenrs.Controls.Cast(Of Control).Single())
             End Sub)
     End Sub
 

@@ -14,6 +14,8 @@ Module Ui
     Private ReadOnly worker As Thread = StartWorker()
 
     Private Function StartWorker() As Thread
+        ' As the program's App.config sets it: Genere leaves its answers open.
+        Net.ServicePointManager.DefaultConnectionLimit = 1000
         Dim thread As New Thread(
             Sub()
                 For Each job As Action In work.GetConsumingEnumerable()
@@ -26,8 +28,6 @@ Module Ui
     End Function
 
     Sub Run(test As Action, Optional answer As Func(Of String, MsgBoxResult) = Nothing)
-        ' As the program's App.config sets it: Genere leaves its answers open.
-        Net.ServicePointManager.DefaultConnectionLimit = 1000
         Dim failure As ExceptionDispatchInfo = Nothing
         Dim finished As New ManualResetEventSlim()
         work.Add(
