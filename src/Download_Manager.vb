@@ -361,6 +361,7 @@ Public Class Download_Manager
         ' The file's address is the page link up to ".com" followed by the href of dlbutton, as in
         ' Download_Check.loadfile.
         link = transfer.Substring(0, transfer.IndexOf(".com")).Trim & ".com" & WebBrowser1.Document.GetElementById("dlbutton").GetAttribute("href")
+        grandezzatot = Math.Round(getdownloadsize() / 1048576.0, 2, MidpointRounding.AwayFromZero) & " MB"
         ' Every element named "description" overwrites estensione, so the last one wins. If there
         ' is none, the previous file name is kept.
         For Each item As HtmlElement In WebBrowser1.Document.All.GetElementsByName("description")

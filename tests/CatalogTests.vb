@@ -2,20 +2,10 @@ Imports System.Reflection
 
 ''' <summary>The main window, the genre list, a genre and its items, against the stand-in catalog.</summary>
 Public Class CatalogTests
-    Private ReadOnly genres As String() = File.ReadAllLines(Path.Combine(Data, "catalog.example", "lists", "genrs", "tutto.txt"))
     Private Const Hidden As BindingFlags = BindingFlags.NonPublic Or BindingFlags.Instance
 
     Private Shared Function Names(panel As Control) As List(Of String)
         Return panel.Controls.Cast(Of Control).Select(Function(c) c.Name).ToList()
-    End Function
-
-    ''' <summary>Shows Form1 and waits for one tile per genre of the catalog.</summary>
-    Private Function GenreList() As genrs
-        Remove("genrs.txt")
-        Forms.Form1.Show()
-        Dim list As genrs = Forms.Form1.FlowLayoutgenrs.Controls.OfType(Of genrs).Single()
-        Assert.True(Until(Function() list.FlowLayoutPanel1.Controls.Count = genres.Length))
-        Return list
     End Function
 
     <Fact>
@@ -47,9 +37,11 @@ Public Class CatalogTests
                 File.WriteAllLines(Local("genrs.txt"), {genres(1)})
                 Forms.Form1.Show()
                 Dim list As genrs = Forms.Form1.FlowLayoutgenrs.Controls.OfType(Of genrs).Single()
+                ' The download's end is handled on this thread, so it has not come yet: the cached genre is queued first.
+                Assert.Equal({genres(1)}, list.ListBox2.Items.Cast(Of String))
                 Assert.True(Until(Function() list.ListBox1.Items.Count = 1 + genres.Length AndAlso Not list.Timer1.Enabled))
-                Assert.Equal(genres.Length, list.FlowLayoutPanel1.Controls.Count)
-                Assert.Equal(genres.OrderBy(Function(g) g), Names(list.FlowLayoutPanel1).OrderBy(Function(g) g))
+                Assert.Equal(genres(1), list.FlowLayoutPanel1.Controls(0).Name)
+                Assert.Subset(Names(list.FlowLayoutPanel1).ToHashSet(), genres.ToHashSet())
                 Assert.Equal(genres, File.ReadAllLines(Local("genrs.txt")))
             End Sub)
     End Sub

@@ -11,7 +11,7 @@ Public Class DownloadTests
 
     <Fact>
     Sub ManagerDownloadsEachFileOfTheQueueWhole()
-        Queue(HostFile("dm-a", "a.bin", MB + 300000), HostFile("dm-b", "b.bin", 2 * MB))
+        Queue(HostFile("dm-a", "a.bin", MB + 300000), HostFile("dm-b", "b.bin", 2200000))
         Remove("a.bin", "b.bin")
         Run(Sub()
                 Forms.Download_Manager.Show()
@@ -20,6 +20,7 @@ Public Class DownloadTests
                 Assert.Equal(HostBytes("dm-b", "b.bin"), File.ReadAllBytes(Local("b.bin")))
                 Assert.False(File.Exists(Local("save.txt")))
                 Assert.Equal("100", Forms.Download_Manager.Label4.Text)
+                Assert.EndsWith(" MB of " & Math.Round(2200000 / MB, 2) & " MB", Forms.Download_Manager.BunifuCustomLabel2.Text)
                 Assert.Contains("Completed: b.bin", Forms.Download_Manager.ListBox2.Items.Cast(Of String))
             End Sub)
     End Sub
@@ -69,10 +70,28 @@ Public Class DownloadTests
     End Sub
 
     <Fact>
+    Sub ExitSavesNoSettingsSoTheNextStartKeepsTheDefaultDestination()
+        Dim saving As Boolean = False
+        Dim hold As Configuration.SettingsSavingEventHandler =
+            Sub(sender, e)
+                saving = True
+                e.Cancel = True
+            End Sub
+        AddHandler Vector_SOLLAFEN.My.Settings.SettingsSaving, hold
+        Try
+            ' What My.Application's Shutdown event runs when the program exits.
+            GetType(Vector_SOLLAFEN.My.MySettings).GetMethod("AutoSaveSettings", Reflection.BindingFlags.NonPublic Or Reflection.BindingFlags.Static).Invoke(Nothing, {Nothing, EventArgs.Empty})
+        Finally
+            RemoveHandler Vector_SOLLAFEN.My.Settings.SettingsSaving, hold
+        End Try
+        Assert.False(saving)
+    End Sub
+
+    <Fact>
     Sub FinishedQueueOpensTheIntegrityCheckInTheHomePanel()
         Queue(HostFile("mc-a", "m.bin", MB + 20))
         Run(Sub()
-                Forms.Form1.Show()
+                GenreList()
                 Forms.Download_Manager.Show()
                 Assert.True(Until(Function() Messages.Contains("All files are completed")))
                 Assert.True(Forms.Form1.FlowLayoutPanelhome.Visible)

@@ -10,6 +10,7 @@ Imports System.Threading
 Module Ui
     Public Messages As New List(Of String)
     Public ReadOnly Data As String = Environment.GetEnvironmentVariable("CATALOG_DATA")
+    Public ReadOnly Genres As String() = File.ReadAllLines(Path.Combine(Data, "catalog.example", "lists", "genrs", "tutto.txt"))
     Private ReadOnly work As New Concurrent.BlockingCollection(Of Action)
     Private ReadOnly worker As Thread = StartWorker()
 
@@ -79,6 +80,16 @@ Module Ui
             Thread.Sleep(10)
         Loop
         Return True
+    End Function
+
+    ''' <summary>Shows Form1 and waits for one tile per genre of the catalog, so that no download of the list
+    ''' is left for a later test.</summary>
+    Function GenreList() As genrs
+        Remove("genrs.txt")
+        Forms.Form1.Show()
+        Dim list As genrs = Forms.Form1.FlowLayoutgenrs.Controls.OfType(Of genrs).Single()
+        Assert.True(Until(Function() list.FlowLayoutPanel1.Controls.Count = Genres.Length))
+        Return list
     End Function
 
     ''' <summary>Puts a file of the given size on the file host and gives the link of its page.</summary>
