@@ -19,10 +19,12 @@ Public Class Download_Check
         Download_Manager.open = 1
         Using sr As StreamReader = New StreamReader(Application.StartupPath & "\link.txt")
             Do While sr.Peek() > -1
-                ' Every line, blank ones included, becomes a link and is counted in
-                ' grandezzalistbox.
-                ListBox1.Items.Add(sr.ReadLine)
-                grandezzalistbox += 1
+                ' Every line that is not blank becomes a link and is counted in grandezzalistbox.
+                Dim line As String = sr.ReadLine
+                If line.Trim <> "" Then
+                    ListBox1.Items.Add(line)
+                    grandezzalistbox += 1
+                End If
             Loop
         End Using
         ' link.txt must hold at least one line. With an empty list, setting SelectedIndex to 0
@@ -86,21 +88,25 @@ Public Class Download_Check
     End Sub
 
     Function getdownloadsize() As Long
-        Dim req = WebRequest.Create(link)
-        ' A HEAD request reads the remote size without downloading the body. Error statuses throw
-        ' from GetResponse and are not caught here.
-        req.Method = "HEAD"
-        Using resp As WebResponse = req.GetResponse()
-            ' ContentLength is -1 when the server sends no length. A local file can never match
-            ' that, so it is logged as not completed.
-            Return resp.ContentLength
-        End Using
+        Try
+            Dim req = WebRequest.Create(link)
+            ' A HEAD request reads the remote size without downloading the body. A failed request,
+            ' or the empty link of a page without dlbutton, gives -1 as below.
+            req.Method = "HEAD"
+            Using resp As WebResponse = req.GetResponse()
+                ' ContentLength is -1 when the server sends no length. A local file can never match
+                ' that, so it is logged as not completed.
+                Return resp.ContentLength
+            End Using
+        Catch ex As Exception
+            Return -1
+        End Try
 
     End Function
 
     Private Sub WebBrowser1_DocumentCompleted(sender As Object, e As WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
-        ' caricato is set to 1 in loadfile and back to 0 once a link is handled. The check
-        ' therefore runs only while it is 0.
+        ' caricato is set to 1 in loadfile and back to 0 once a link is handled, except the last. The
+        ' check therefore runs only while it is 0.
         If caricato = 0 Then
             loadfile()
         Else
@@ -164,9 +170,8 @@ Public Class Download_Check
                         ListBox1.Items.Remove(ListBox1.SelectedItem)
                     End If
                 ElseIf grandezzalistbox < 0 Then
-                    ' The summary only runs on the call after the count reached zero. That call
-                    ' needs another DocumentCompleted to arrive while caricato is 0, because the
-                    ' zero branch loads no further page.
+                    ' loadfile sums up as soon as the count reaches zero and keeps caricato at 1,
+                    ' so no later page is checked.
                     salva()
                 End If
             Else
@@ -277,20 +282,27 @@ Public Class Download_Check
         Dim url As String = zippy
         Dim x As String = url
         x = x.Substring(0, x.IndexOf(".com")).Trim
-        ' The loaded page must contain an element with id "dlbutton", or GetElementById returns
-        ' Nothing.
-        link = x & ".com" & WebBrowser1.Document.GetElementById("dlbutton").GetAttribute("href")
+        ' A page without an element with id "dlbutton", such as that of a removed file, gives an
+        ' empty link, and getdownloadsize then reports -1.
+        Dim bottone As HtmlElement = WebBrowser1.Document.GetElementById("dlbutton")
+        link = If(bottone Is Nothing, "", x & ".com" & bottone.GetAttribute("href"))
         Dim intWebPageTitlePosition As Integer
         Dim strWebPageTitle As String
         strWebPageTitle = WebBrowser1.DocumentTitle
         intWebPageTitlePosition = InStr(strWebPageTitle, "Zippyshare.com - ")
-        ' InStr is 1-based, so subtracting 1 gives the Substring index. For the title
+        ' InStr and Mid are both 1-based, so Mid starts right after the prefix. For the title
         ' "Zippyshare.com - song.mp3", InStr returns 1 and the result is "song.mp3", which becomes
         ' the local file name. If the prefix is absent, InStr returns 0 and the first 16
-        ' characters are dropped.
-        estensione = strWebPageTitle.Substring(intWebPageTitlePosition - 1 + "Zippyshare.com - ".Length)
+        ' characters are dropped; a shorter title gives an empty name.
+        estensione = Mid(strWebPageTitle, intWebPageTitlePosition + "Zippyshare.com - ".Length)
         caricato = 1
         controlla()
+        ' The last link loads no further page, so the summary follows at once. caricato stays 1, so
+        ' the page's later events start no check.
+        If grandezzalistbox = 0 Then
+            caricato = 1
+            salva()
+        End If
     End Sub
 
     Private Sub BunifuCustomLabel5_Click(sender As Object, e As EventArgs) Handles BunifuCustomLabel5.Click

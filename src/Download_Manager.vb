@@ -147,7 +147,9 @@ Public Class Download_Manager
                         ' Opening link.txt has no Try, so a missing file throws out of Load.
                         Using sw As IO.StreamReader = New IO.StreamReader(Application.StartupPath & cartellalink & "\link.txt")
                             While sw.Peek() > -1
-                                ListBox1.Items.Add(sw.ReadLine())
+                                ' Blank lines are no links and are left out.
+                                Dim line As String = sw.ReadLine()
+                                If line.Trim <> "" Then ListBox1.Items.Add(line)
                             End While
                         End Using
 
@@ -159,7 +161,8 @@ Public Class Download_Manager
             Else
                 Using sw As IO.StreamReader = New IO.StreamReader(Application.StartupPath & cartellalink & "\link.txt")
                     While sw.Peek() > -1
-                        ListBox1.Items.Add(sw.ReadLine())
+                        Dim line As String = sw.ReadLine()
+                        If line.Trim <> "" Then ListBox1.Items.Add(line)
                     End While
                 End Using
 
@@ -316,15 +319,19 @@ Public Class Download_Manager
     End Sub
     ''' <summary>
     ''' Sends a HEAD request to the current link and returns its Content-Length. A failing request
-    ''' throws out to the caller.
+    ''' gives -1, as an absent Content-Length does.
     ''' </summary>
     Function getdownloadsize() As Long
-        Dim req As System.Net.WebRequest = System.Net.WebRequest.Create(link)
-        req.Method = "HEAD"
+        Try
+            Dim req As System.Net.WebRequest = System.Net.WebRequest.Create(link)
+            req.Method = "HEAD"
 
-        Using resp As System.Net.WebResponse = req.GetResponse()
-            Return resp.ContentLength
-        End Using
+            Using resp As System.Net.WebResponse = req.GetResponse()
+                Return resp.ContentLength
+            End Using
+        Catch ex As Exception
+            Return -1
+        End Try
     End Function
     Private Sub WebBrowser1_DocumentCompleted(ByVal sender As Object, ByVal e As System.Windows.Forms.WebBrowserDocumentCompletedEventArgs) Handles WebBrowser1.DocumentCompleted
         ' The page raises DocumentCompleted again on later loads, and the guard makes only the
@@ -359,11 +366,17 @@ Public Class Download_Manager
     Sub download()
         Dim transfer As String = CStr(zippy)
         ' The file's address is the page link up to ".com" followed by the href of dlbutton, as in
-        ' Download_Check.loadfile.
-        link = transfer.Substring(0, transfer.IndexOf(".com")).Trim & ".com" & WebBrowser1.Document.GetElementById("dlbutton").GetAttribute("href")
+        ' Download_Check.loadfile. A page without dlbutton, such as that of a removed file, has
+        ' nothing to download and is retried as a failed download.
+        Dim bottone As HtmlElement = WebBrowser1.Document.GetElementById("dlbutton")
+        If bottone Is Nothing Then
+            errorfixdownload()
+            Exit Sub
+        End If
+        link = transfer.Substring(0, transfer.IndexOf(".com")).Trim & ".com" & bottone.GetAttribute("href")
         grandezzatot = Math.Round(getdownloadsize() / 1048576.0, 2, MidpointRounding.AwayFromZero) & " MB"
-        ' Every element named "description" overwrites estensione, so the last one wins. If there
-        ' is none, the previous file name is kept.
+        ' Every element named "description" that holds aVariable overwrites estensione, so the last
+        ' one wins. If there is none, the previous file name is kept.
         For Each item As HtmlElement In WebBrowser1.Document.All.GetElementsByName("description")
 
             Dim itemvaule As String = item.GetAttribute("content")
@@ -374,7 +387,7 @@ Public Class Download_Manager
             ' Locate the starting point of aVariable within the longer string myString.
             pText = InStr(itemvaule, aVariable)
             ' Extract the name from the string.
-            estensione = IO.Path.GetFileName(itemvaule.Substring(pText + aVariable.Length - 1))
+            If pText > 0 Then estensione = IO.Path.GetFileName(itemvaule.Substring(pText + aVariable.Length - 1))
 
         Next
 

@@ -13,9 +13,15 @@ Public Class Genere
     End Sub
 
     Private Sub Genere_Load(sender As Object, e As EventArgs) Handles Me.Load
-        ' Both downloads run on the UI thread, so the tile blocks until the server answers.
-        caricanome()
-        caricacolore()
+        ' Both downloads run on the UI thread, so the tile blocks until the server answers. A genre
+        ' whose files can't be read keeps the designer's name and colours, and done still lets the
+        ' next tile follow.
+        Try
+            caricanome()
+            caricacolore()
+        Catch ex As Exception
+            My.Settings.done = 1
+        End Try
         Try
             ' Any failure while deleting is ignored.
             File.Delete(Application.StartupPath + "\" + Name + ".txt")
@@ -30,13 +36,13 @@ Public Class Genere
         ' The control's Name is the path segment, so it must be set before Load runs. Only spaces
         ' are escaped.
         Dim webReq As WebRequest = WebRequest.Create("http://catalog.example/genrs/" + Name.Replace(" ", "%20") + "/nome.txt")
-        ' A missing file or an error status raises an exception here, and this method does not
-        ' catch it.
+        ' A missing file or an error status raises an exception here, which Genere_Load catches.
         Dim resp As HttpWebResponse = webReq.GetResponse() 'meglio sarebbe prima verificare che il file esiste
         ' 2)  Create a StreamReader to receive the answer
         Dim leggi As StreamReader = New StreamReader(resp.GetResponseStream)
         ' 3)  Read the response  
         Dim cont As String = leggi.ReadToEnd()
+        leggi.Close()
         ' The label shows the whole response, including any trailing newline.
         Label1.Text = cont
 
@@ -51,6 +57,7 @@ Public Class Genere
         Dim leggi As StreamReader = New StreamReader(resp.GetResponseStream)
         ' 3)  Read the response  
         Dim colorey As String = leggi.ReadToEnd()
+        leggi.Close()
         colorey = Replace(colorey, "#", "")
         Dim R As String
         Dim G As String
@@ -95,7 +102,11 @@ Public Class Genere
     End Sub
 
     Private Sub BunifuCustomLabel2_Click_1(sender As Object, e As EventArgs) Handles MyBase.Click
-        ' Clearing first keeps only one detail view in the panel.
+        ' Clearing first keeps only one detail view in the panel. Clear does not dispose the view it
+        ' removes, nor its web browser.
+        For Each view As Control In Form1.FlowLayoutgenerescelto.Controls.Cast(Of Control).ToArray()
+            view.Dispose()
+        Next
         Form1.FlowLayoutgenerescelto.Controls.Clear()
 
         Try
@@ -142,6 +153,9 @@ Public Class Genere
     ''' same steps.
     ''' </summary>
     Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Label1.Click
+        For Each view As Control In Form1.FlowLayoutgenerescelto.Controls.Cast(Of Control).ToArray()
+            view.Dispose()
+        Next
         Form1.FlowLayoutgenerescelto.Controls.Clear()
 
         Try
@@ -170,6 +184,9 @@ Public Class Genere
     End Sub
 
     Private Sub BunifuGradientPanel1_Click(sender As Object, e As EventArgs) Handles BunifuGradientPanel1.Click
+        For Each view As Control In Form1.FlowLayoutgenerescelto.Controls.Cast(Of Control).ToArray()
+            view.Dispose()
+        Next
         Form1.FlowLayoutgenerescelto.Controls.Clear()
 
         Try

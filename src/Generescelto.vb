@@ -22,6 +22,8 @@ Public Class Generescelto
     End Sub
 
     Sub d_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles d.DownloadFileCompleted
+        ' A failed download leaves no list of this genre to read.
+        If e.Error IsNot Nothing Then Exit Sub
         Using sr As New StreamReader(Application.StartupPath & "\genere.txt")
             Dim line As String
             ' Read and display lines from the file until the end of the file is reached.
@@ -64,6 +66,13 @@ Public Class Generescelto
     End Sub
 
     Private Sub BunifuFlatButton8_Click(sender As Object, e As EventArgs) Handles BunifuFlatButton8.Click
+        ' While the list is still downloading, its end brings the update, and the WebClient takes
+        ' no second download.
+        If d.IsBusy Then Exit Sub
+        ' Clear does not dispose the tiles it removes.
+        For Each tile As Control In FlowLayoutPanel1.Controls.Cast(Of Control).ToArray()
+            tile.Dispose()
+        Next
         FlowLayoutPanel1.Controls.Clear()
         ListBox1.Items.Clear()
         ' Clearing the list and zeroing tot first keeps tot equal to the item count, since the

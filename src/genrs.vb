@@ -46,6 +46,8 @@ Public Class genrs
     End Sub
     Private Sub d_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles d.DownloadFileCompleted
         My.Settings.done = "1"
+        ' A failed download leaves no list to read; the names read from the local copy stay.
+        If e.Error IsNot Nothing Then Exit Sub
         Using reader As StreamReader = New StreamReader(Application.StartupPath & "\genrs.txt")
             While (reader.Peek() > -1)
                 While (reader.Peek() > -1)
@@ -54,7 +56,8 @@ Public Class genrs
                 End While
             End While
             For i As Integer = 0 To (ListBox1.Items.Count - 1)
-                If ListBox2.Items.Contains(ListBox1.Items(i)) = False Then
+                ' A name read from the local copy may already have its tile, named after it.
+                If ListBox2.Items.Contains(ListBox1.Items(i)) = False AndAlso FlowLayoutPanel1.Controls.ContainsKey(ListBox1.Items(i)) = False Then
                     Try
                         ListBox2.Items.Add(ListBox1.Items(i))
                         cont = cont + 1
@@ -69,7 +72,13 @@ Public Class genrs
 
 
     Private Sub BunifuFlatButton8_Click(sender As Object, e As EventArgs) Handles BunifuFlatButton8.Click
-
+        ' While the list is still downloading, its end brings the update, and the WebClient takes
+        ' no second download.
+        If d.IsBusy Then Exit Sub
+        ' Clear does not dispose the tiles it removes.
+        For Each tile As Control In FlowLayoutPanel1.Controls.Cast(Of Control).ToArray()
+            tile.Dispose()
+        Next
         FlowLayoutPanel1.Controls.Clear()
         carica()
 

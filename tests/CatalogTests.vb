@@ -39,9 +39,11 @@ Public Class CatalogTests
                 Dim list As genrs = Forms.Form1.FlowLayoutgenrs.Controls.OfType(Of genrs).Single()
                 ' The download's end is handled on this thread, so it has not come yet: the cached genre is queued first.
                 Assert.Equal({genres(1)}, list.ListBox2.Items.Cast(Of String))
+                ' On a slow network the timer makes its tile before the download ends, as here.
+                list.onebyone()
                 Assert.True(Until(Function() list.ListBox1.Items.Count = 1 + genres.Length AndAlso Not list.Timer1.Enabled))
                 Assert.Equal(genres(1), list.FlowLayoutPanel1.Controls(0).Name)
-                Assert.Subset(Names(list.FlowLayoutPanel1).ToHashSet(), genres.ToHashSet())
+                Assert.Equal(genres.OrderBy(Function(g) g), Names(list.FlowLayoutPanel1).OrderBy(Function(g) g))
                 Assert.Equal(genres, File.ReadAllLines(Local("genrs.txt")))
             End Sub)
     End Sub
@@ -59,6 +61,41 @@ Public Class CatalogTests
                 Next
                 Assert.NotEqual(tiles(0).BunifuGradientPanel1.GradientTopLeft.ToArgb(), tiles(1).BunifuGradientPanel1.GradientTopLeft.ToArgb())
                 Assert.NotEqual(tiles(0).BunifuGradientPanel1.GradientTopRight.ToArgb(), tiles(1).BunifuGradientPanel1.GradientTopRight.ToArgb())
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub UpdateWhileTheListDownloadsWaitsForThatDownload()
+        Run(Sub()
+                Dim list As genrs = GenreList()
+                Click(list.BunifuFlatButton8)
+                Click(list.BunifuFlatButton8)
+                ' Read at the start, from the local copy and from the download of the first Update.
+                Assert.True(Until(Function() list.ListBox1.Items.Count = 3 * genres.Length AndAlso Not list.Timer1.Enabled))
+                Assert.Equal(genres, Names(list.FlowLayoutPanel1))
+                Dim chosen As Generescelto = OpenGenre(list)
+                Click(chosen.BunifuFlatButton8)
+                Click(chosen.BunifuFlatButton8)
+                Assert.True(Until(Function() chosen.FlowLayoutPanel1.Controls.Count > 0))
+                Dim items As String() = File.ReadAllLines(Path.Combine(Data, "www.catalog.example", "app", "genrs", "Rock", "tutto.txt"))
+                Assert.Equal(items.Take(5), Names(chosen.FlowLayoutPanel1))
+            End Sub)
+    End Sub
+
+    <Fact>
+    Sub GenreGoneFromTheCatalogGetsATileAndAnEmptyView()
+        Run(Sub()
+                File.WriteAllLines(Local("genrs.txt"), {"Gone"})
+                Forms.Form1.Show()
+                Dim list As genrs = Forms.Form1.FlowLayoutgenrs.Controls.OfType(Of genrs).Single()
+                Assert.True(Until(Function() list.FlowLayoutPanel1.Controls.Count = 1 + genres.Length AndAlso Not list.Timer1.Enabled))
+                Click(list.FlowLayoutPanel1.Controls.Cast(Of Genere).Single(Function(g) g.Name = "Gone").Label1)
+                Dim view As Generescelto = Forms.Form1.FlowLayoutgenerescelto.Controls.OfType(Of Generescelto).Single()
+                Dim ended As Boolean = False
+                AddHandler CType(GetType(Generescelto).GetProperty("d", Hidden).GetValue(view), Net.WebClient).DownloadFileCompleted, Sub() ended = True
+                Assert.True(Until(Function() ended))
+                Assert.Empty(view.FlowLayoutPanel1.Controls)
+                Assert.Empty(Messages)
             End Sub)
     End Sub
 

@@ -11,7 +11,9 @@ Public Class DownloadTests
 
     <Fact>
     Sub ManagerDownloadsEachFileOfTheQueueWhole()
-        Queue(HostFile("dm-a", "a.bin", MB + 300000), HostFile("dm-b", "b.bin", 2200000))
+        ' A blank line in link.txt, and on the page of b a second element named description that names no file.
+        Queue(HostFile("dm-a", "a.bin", MB + 300000), "", HostFile("dm-b", "b.bin", 2200000))
+        HostPage("dm-b", "b.bin", "<meta name=""description"" content=""Free file hosting"">")
         Remove("a.bin", "b.bin")
         Run(Sub()
                 Forms.Download_Manager.Show()
@@ -25,30 +27,50 @@ Public Class DownloadTests
             End Sub)
     End Sub
 
-    <Fact>
-    Sub ManagerRetriesAFileUnderOneMegabyteAndSaysSoWithoutAutofix()
-        Dim link As String = HostFile("dm-small", "small.bin", 500000)
-        Queue(link)
-        Dim saved As String() = Nothing
+    ''' <summary>Runs the Download Manager on the queue, with autofix off, until all is done; each retry
+    ''' message runs retried first.</summary>
+    Private Shared Sub RunRetrying(retried As Action)
         Vector_SOLLAFEN.My.Settings.autofix = False
         Try
             Run(Sub()
                     Forms.Download_Manager.Show()
                     Assert.True(Until(Function() Messages.Contains(Done)))
-                    Assert.Equal(HostBytes("dm-small", "small.bin"), File.ReadAllBytes(Local("small.bin")))
                 End Sub,
                 Function(text)
-                    If text.StartsWith("there is an error") Then
-                        saved = File.ReadAllLines(Local("save.txt"))
-                        HostFile("dm-small", "small.bin", MB + 1000)
-                    End If
+                    If text.StartsWith("there is an error") Then retried()
                     Return MsgBoxResult.No
                 End Function)
         Finally
             Vector_SOLLAFEN.My.Settings.autofix = True
         End Try
+    End Sub
+
+    <Fact>
+    Sub ManagerRetriesAFileUnderOneMegabyteAndSaysSoWithoutAutofix()
+        Dim link As String = HostFile("dm-small", "small.bin", 500000)
+        Queue(link)
+        Dim saved As String() = Nothing
+        RunRetrying(Sub()
+                        saved = File.ReadAllLines(Local("save.txt"))
+                        HostFile("dm-small", "small.bin", MB + 1000)
+                    End Sub)
+        Assert.Equal(HostBytes("dm-small", "small.bin"), File.ReadAllBytes(Local("small.bin")))
         Assert.Equal({link}, saved)
         Assert.Equal(1, Messages.Where(Function(m) m.StartsWith("there is an error")).Count())
+    End Sub
+
+    <Fact>
+    Sub ManagerRetriesARemovedFileAndADeadLinkUntilTheHostHasThem()
+        Dim gone As String = Unhost("dm-gone")
+        Unhost("dm-dead")
+        Queue(gone, HostPage("dm-dead", "dead.bin"))
+        Remove("gone.bin", "dead.bin")
+        RunRetrying(Sub()
+                        If File.Exists(Local("gone.bin")) Then HostFile("dm-dead", "dead.bin", MB + 2) Else HostFile("dm-gone", "gone.bin", MB + 1)
+                    End Sub)
+        Assert.Equal(HostBytes("dm-gone", "gone.bin"), File.ReadAllBytes(Local("gone.bin")))
+        Assert.Equal(HostBytes("dm-dead", "dead.bin"), File.ReadAllBytes(Local("dead.bin")))
+        Assert.Equal(2, Messages.Where(Function(m) m.StartsWith("there is an error")).Count())
     End Sub
 
     <Fact>
@@ -131,6 +153,23 @@ Public Class DownloadTests
             End Function)
         Assert.Equal({"Log", "whole.bin   Completed", "short.bin   Not completed", "missing.bin   Not downloaded"}, log)
         Assert.Equal({cut, missing}, saved)
+        Assert.Contains("Do you want to save your check status? Completed: 1 / Not completed or not downloaded: 2", Messages)
+    End Sub
+
+    <Fact>
+    Sub CheckSumsUpAfterAPageWithoutFramesAndLogsARemovedFileAndADeadLink()
+        Dim whole As String = HostFile("dc-whole", "whole.bin", MB + 100)
+        Dim gone As String = Unhost("dc-gone")
+        Unhost("dc-dead")
+        File.WriteAllBytes(Local("whole.bin"), HostBytes("dc-whole", "whole.bin"))
+        File.WriteAllBytes(Local("dead.bin"), New Byte() {1, 2, 3})
+        ' The last page has no frame, so no event follows its own.
+        Queue(whole, "", gone, HostPage("dc-dead", "dead.bin"))
+        Run(Sub()
+                Forms.Download_Check.Show()
+                Assert.True(Until(Function() Messages.Contains("All is done, do you want to exit?")))
+                Assert.Equal({"Log", "whole.bin   Completed", "   Not downloaded", "dead.bin   Not completed"}, Forms.Download_Check.ListBox2.Items.Cast(Of String))
+            End Sub)
         Assert.Contains("Do you want to save your check status? Completed: 1 / Not completed or not downloaded: 2", Messages)
     End Sub
 End Class

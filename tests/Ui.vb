@@ -15,8 +15,6 @@ Module Ui
     Private ReadOnly worker As Thread = StartWorker()
 
     Private Function StartWorker() As Thread
-        ' As the program's App.config sets it: Genere leaves its answers open.
-        Net.ServicePointManager.DefaultConnectionLimit = 1000
         Dim thread As New Thread(
             Sub()
                 For Each job As Action In work.GetConsumingEnumerable()
@@ -101,6 +99,25 @@ Module Ui
         Dim random As New Random(size)
         random.NextBytes(bytes)
         File.WriteAllBytes(Path.Combine(folder, name), bytes)
+        Return "http://files.example.com/v/" & id & "/file.html"
+    End Function
+
+    ''' <summary>Puts on the file host, in place of the page made for the file of id, a page without a
+    ''' frame that names the file and links it as dlbutton, with more at the end of its body.</summary>
+    Function HostPage(id As String, name As String, Optional more As String = "") As String
+        Dim folder As String = Path.Combine(Data, "files.example.com", "v", id)
+        Directory.CreateDirectory(folder)
+        File.WriteAllText(Path.Combine(folder, "file.html"),
+            "<html><head><title>Zippyshare.com - " & name & "</title><meta name=""description"" content=""Information about  " & name & """></head>" &
+            "<body><a id=""dlbutton"" href=""/d/" & id & "/" & name & """>Download</a>" & more & "</body></html>")
+        Return "http://files.example.com/v/" & id & "/file.html"
+    End Function
+
+    ''' <summary>Takes the file of id and its page off the host, as the host does with a removed file.</summary>
+    Function Unhost(id As String) As String
+        For Each folder As String In {Path.Combine(Data, "files.example.com", "d", id), Path.Combine(Data, "files.example.com", "v", id)}
+            If Directory.Exists(folder) Then Directory.Delete(folder, True)
+        Next
         Return "http://files.example.com/v/" & id & "/file.html"
     End Function
 

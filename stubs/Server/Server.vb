@@ -4,9 +4,9 @@
 ' the host it asked for. Usage: mono Server.exe PORT DATA
 ' - GET or HEAD of host H and path P answers the file DATA/H/P (percent-decoded) with its
 '   Content-Length, or 404.
-' - A file-host page /v/ID/file.html, when DATA/H/d/ID/ holds one file NAME, is a page that names
-'   NAME in its title and description, links it as the element dlbutton (/d/ID/NAME), and holds
-'   one frame, as the host's pages do.
+' - A file-host page /v/ID/file.html that is not such a file, when DATA/H/d/ID/ holds one file
+'   NAME, is a page that names NAME in its title and description, links it as the element
+'   dlbutton (/d/ID/NAME), and holds one frame, as the host's pages do.
 Module Server
     Private data As String
 
@@ -29,10 +29,10 @@ Module Server
             Dim parts As String() = context.Request.Url.AbsolutePath.Split("/"c)
             Dim file As String = Path.Combine(data, host, String.Join(Path.DirectorySeparatorChar, Array.ConvertAll(parts, AddressOf Uri.UnescapeDataString)).TrimStart(Path.DirectorySeparatorChar))
             Dim body As Byte() = Nothing
-            If parts.Length = 4 AndAlso parts(1) = "v" AndAlso parts(3) = "file.html" Then
-                body = PageFor(host, Uri.UnescapeDataString(parts(2)))
-            ElseIf IO.File.Exists(file) Then
+            If IO.File.Exists(file) Then
                 body = IO.File.ReadAllBytes(file)
+            ElseIf parts.Length = 4 AndAlso parts(1) = "v" AndAlso parts(3) = "file.html" Then
+                body = PageFor(host, Uri.UnescapeDataString(parts(2)))
             End If
             If body Is Nothing Then
                 response.StatusCode = 404
