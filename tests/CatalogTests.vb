@@ -77,7 +77,7 @@ Public Class CatalogTests
                 Click(chosen.BunifuFlatButton8)
                 Click(chosen.BunifuFlatButton8)
                 Assert.True(Until(Function() chosen.FlowLayoutPanel1.Controls.Count > 0))
-                Dim items As String() = File.ReadAllLines(Path.Combine(Data, "www.catalog.example", "app", "genrs", "Rock", "tutto.txt"))
+                Dim items As String() = RockItems()
                 Assert.Equal(items.Take(5), Names(chosen.FlowLayoutPanel1))
             End Sub)
     End Sub
@@ -99,6 +99,11 @@ Public Class CatalogTests
             End Sub)
     End Sub
 
+    ''' <summary>The items of the genre that OpenGenre opens, in catalog order.</summary>
+    Private Shared Function RockItems() As String()
+        Return File.ReadAllLines(Path.Combine(Data, "www.catalog.example", "app", "genrs", "Rock", "tutto.txt"))
+    End Function
+
     ''' <summary>Clicks the genre with seven items and waits for its first tiles.</summary>
     Private Function OpenGenre(list As genrs) As Generescelto
         Dim rock As Genere = list.FlowLayoutPanel1.Controls.Cast(Of Genere).First(Function(g) g.Name = "Rock")
@@ -112,7 +117,7 @@ Public Class CatalogTests
     Sub ChosenGenreShowsFiveItemsThenLoadMoreTheRestThenNothing()
         Run(Sub()
                 Dim chosen As Generescelto = OpenGenre(GenreList())
-                Dim items As String() = File.ReadAllLines(Path.Combine(Data, "www.catalog.example", "app", "genrs", "Rock", "tutto.txt"))
+                Dim items As String() = RockItems()
                 Assert.True(Forms.Form1.FlowLayoutgenerescelto.Visible)
                 Assert.False(Forms.Form1.FlowLayoutgenrs.Visible)
                 Assert.Equal(items.Take(5), Names(chosen.FlowLayoutPanel1))

@@ -99,7 +99,7 @@ Module Ui
         Dim random As New Random(size)
         random.NextBytes(bytes)
         File.WriteAllBytes(Path.Combine(folder, name), bytes)
-        Return "http://files.example.com/v/" & id & "/file.html"
+        Return PageLink(id)
     End Function
 
     ''' <summary>Puts on the file host, in place of the page made for the file of id, a page without a
@@ -110,7 +110,7 @@ Module Ui
         File.WriteAllText(Path.Combine(folder, "file.html"),
             "<html><head><title>Zippyshare.com - " & name & "</title><meta name=""description"" content=""Information about  " & name & """></head>" &
             "<body><a id=""dlbutton"" href=""/d/" & id & "/" & name & """>Download</a>" & more & "</body></html>")
-        Return "http://files.example.com/v/" & id & "/file.html"
+        Return PageLink(id)
     End Function
 
     ''' <summary>Takes the file of id and its page off the host, as the host does with a removed file.</summary>
@@ -118,6 +118,11 @@ Module Ui
         For Each folder As String In {Path.Combine(Data, "files.example.com", "d", id), Path.Combine(Data, "files.example.com", "v", id)}
             If Directory.Exists(folder) Then Directory.Delete(folder, True)
         Next
+        Return PageLink(id)
+    End Function
+
+    ''' <summary>The link of the file host's page for the file of id.</summary>
+    Function PageLink(id As String) As String
         Return "http://files.example.com/v/" & id & "/file.html"
     End Function
 
