@@ -5,7 +5,7 @@ Public Class Download_Check
     Dim zippy As String
     Dim grandezzalistbox As Integer = 0
     Dim caricato As Integer = 0
-    Dim estensione As String
+    Dim nomefile As String
     Dim save As StreamWriter
     Public open As Integer = 0
     Dim fatto As Integer = 0
@@ -118,8 +118,8 @@ Public Class Download_Check
         ' "D" means files are expected in the application folder. Any other value is used as the
         ' folder path below, where the same branches repeat.
         If My.Settings.destination = "D" Then
-            If System.IO.File.Exists(Application.StartupPath & "\" & estensione) Then
-                Dim di As New System.IO.FileInfo(Application.StartupPath & "\" & estensione)
+            If System.IO.File.Exists(Application.StartupPath & "\" & nomefile) Then
+                Dim di As New System.IO.FileInfo(Application.StartupPath & "\" & nomefile)
                 ' grandezzalistbox counts the links not yet checked and drops by one per check.
                 ' More than zero means another link is queued, so the next page is loaded. Zero
                 ' means this was the last link. Below zero means every link is done. With 3 links
@@ -129,7 +129,7 @@ Public Class Download_Check
                     If di.Length = getdownloadsize() Then
                         caricato = 0
                         WebBrowser1.Stop()
-                        ListBox2.Items.Add(estensione & "   Completed")
+                        ListBox2.Items.Add(nomefile & "   Completed")
                         completi = completi + 1
                         ' ListBox1 is used as a queue whose head is always the current link. The
                         ' checked item is removed first, so index 0 is the next link.
@@ -145,7 +145,7 @@ Public Class Download_Check
                         caricato = 0
                         WebBrowser1.Stop()
                         ListBoxfilenot.Items.Add(ListBox1.SelectedItem.ToString)
-                        ListBox2.Items.Add(estensione & "   Not completed")
+                        ListBox2.Items.Add(nomefile & "   Not completed")
                         ncompleti = ncompleti + 1
                         ListBox1.Items.Remove(ListBox1.SelectedItem)
                         ListBox1.SelectedIndex = 0
@@ -158,14 +158,14 @@ Public Class Download_Check
                     If di.Length = getdownloadsize() Then
                         caricato = 0
                         WebBrowser1.Stop()
-                        ListBox2.Items.Add(estensione & "   Completed")
+                        ListBox2.Items.Add(nomefile & "   Completed")
                         completi = completi + 1
                         ListBox1.Items.Remove(ListBox1.SelectedItem)
                     Else
                         caricato = 0
                         WebBrowser1.Stop()
                         ListBoxfilenot.Items.Add(ListBox1.SelectedItem.ToString)
-                        ListBox2.Items.Add(estensione & "   Not completed")
+                        ListBox2.Items.Add(nomefile & "   Not completed")
                         ncompleti = ncompleti + 1
                         ListBox1.Items.Remove(ListBox1.SelectedItem)
                     End If
@@ -181,7 +181,7 @@ Public Class Download_Check
                     caricato = 0
                     WebBrowser1.Stop()
                     ListBoxfilenot.Items.Add(ListBox1.SelectedItem.ToString)
-                    ListBox2.Items.Add(estensione & "   Not downloaded")
+                    ListBox2.Items.Add(nomefile & "   Not downloaded")
                     ncompleti = ncompleti + 1
                     ListBox1.Items.Remove(ListBox1.SelectedItem)
                     ListBox1.SelectedIndex = 0
@@ -193,7 +193,7 @@ Public Class Download_Check
                     caricato = 0
                     WebBrowser1.Stop()
                     ListBoxfilenot.Items.Add(ListBox1.SelectedItem.ToString)
-                    ListBox2.Items.Add(estensione & "   Not downloaded")
+                    ListBox2.Items.Add(nomefile & "   Not downloaded")
                     ncompleti = ncompleti + 1
                     ListBox1.Items.Remove(ListBox1.SelectedItem)
                 ElseIf grandezzalistbox < 0 Then
@@ -201,14 +201,14 @@ Public Class Download_Check
                 End If
             End If
         Else
-            If System.IO.File.Exists(My.Settings.destination & "\" & estensione) Then
-                Dim di As New System.IO.FileInfo(My.Settings.destination & "\" & estensione)
+            If System.IO.File.Exists(My.Settings.destination & "\" & nomefile) Then
+                Dim di As New System.IO.FileInfo(My.Settings.destination & "\" & nomefile)
                 grandezzalistbox = grandezzalistbox - 1
                 If grandezzalistbox > 0 Then
                     If di.Length = getdownloadsize() Then
                         caricato = 0
                         WebBrowser1.Stop()
-                        ListBox2.Items.Add(estensione & "   Completed")
+                        ListBox2.Items.Add(nomefile & "   Completed")
                         completi = completi + 1
                         ListBox1.Items.Remove(ListBox1.SelectedItem)
                         ListBox1.SelectedIndex = 0
@@ -220,7 +220,7 @@ Public Class Download_Check
                         caricato = 0
                         WebBrowser1.Stop()
                         ListBoxfilenot.Items.Add(ListBox1.SelectedItem.ToString)
-                        ListBox2.Items.Add(estensione & "   Not completed")
+                        ListBox2.Items.Add(nomefile & "   Not completed")
                         ncompleti = ncompleti + 1
                         ListBox1.Items.Remove(ListBox1.SelectedItem)
                         ListBox1.SelectedIndex = 0
@@ -233,14 +233,14 @@ Public Class Download_Check
                     If di.Length = getdownloadsize() Then
                         caricato = 0
                         WebBrowser1.Stop()
-                        ListBox2.Items.Add(estensione & "   Completed")
+                        ListBox2.Items.Add(nomefile & "   Completed")
                         completi = completi + 1
                         ListBox1.Items.Remove(ListBox1.SelectedItem)
                     Else
                         caricato = 0
                         WebBrowser1.Stop()
                         ListBoxfilenot.Items.Add(ListBox1.SelectedItem.ToString)
-                        ListBox2.Items.Add(estensione & "   Not completed")
+                        ListBox2.Items.Add(nomefile & "   Not completed")
                         ncompleti = ncompleti + 1
                         ListBox1.Items.Remove(ListBox1.SelectedItem)
                     End If
@@ -253,7 +253,7 @@ Public Class Download_Check
                     caricato = 0
                     WebBrowser1.Stop()
                     ListBoxfilenot.Items.Add(ListBox1.SelectedItem.ToString)
-                    ListBox2.Items.Add(estensione & "   Not downloaded")
+                    ListBox2.Items.Add(nomefile & "   Not downloaded")
                     ncompleti = ncompleti + 1
                     ListBox1.Items.Remove(ListBox1.SelectedItem)
                     ListBox1.SelectedIndex = 0
@@ -265,7 +265,7 @@ Public Class Download_Check
                     caricato = 0
                     WebBrowser1.Stop()
                     ListBoxfilenot.Items.Add(ListBox1.SelectedItem.ToString)
-                    ListBox2.Items.Add(estensione & "   Not downloaded")
+                    ListBox2.Items.Add(nomefile & "   Not downloaded")
                     ncompleti = ncompleti + 1
                     ListBox1.Items.Remove(ListBox1.SelectedItem)
                 ElseIf grandezzalistbox < 0 Then
@@ -294,7 +294,7 @@ Public Class Download_Check
         ' "Zippyshare.com - song.mp3", InStr returns 1 and the result is "song.mp3", which becomes
         ' the local file name. If the prefix is absent, InStr returns 0 and the first 16
         ' characters are dropped; a shorter title gives an empty name.
-        estensione = Mid(strWebPageTitle, intWebPageTitlePosition + "Zippyshare.com - ".Length)
+        nomefile = Mid(strWebPageTitle, intWebPageTitlePosition + "Zippyshare.com - ".Length)
         caricato = 1
         controlla()
         ' The last link loads no further page, so the summary follows at once. caricato stays 1, so

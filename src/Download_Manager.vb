@@ -4,7 +4,7 @@ Public Class Download_Manager
     Dim link As String
     Dim browser As New WebBrowser
     Dim stato As String = "1"
-    Dim estensione As String
+    Dim nomefile As String
     Dim zippy As String
     Dim grandezzalistbox As Integer
     Dim colore As New Pen(New SolidBrush(Color.FromArgb(18, 28, 37)))
@@ -193,7 +193,7 @@ Public Class Download_Manager
         If My.Settings.destination = "D" Then
 
 
-            Dim newFile As New IO.FileInfo(Application.StartupPath & "\" & estensione)
+            Dim newFile As New IO.FileInfo(Application.StartupPath & "\" & nomefile)
             ' Any file under 1048576 bytes (1 MB) is treated as a failed download and retried.
             If newFile.Length < 1048576 Then
                 errorfixdownload()
@@ -206,7 +206,7 @@ Public Class Download_Manager
                 Exit Sub
             End If
         Else
-            Dim newFile As New IO.FileInfo(My.Settings.destination & "\" & estensione)
+            Dim newFile As New IO.FileInfo(My.Settings.destination & "\" & nomefile)
             If newFile.Length < 1048576 Then
                 errorfixdownload()
 
@@ -224,7 +224,7 @@ Public Class Download_Manager
         ' branch.
         grandezzalistbox = grandezzalistbox - 1
         If grandezzalistbox > 0 Then
-            ListBox2.Items.Add("Completed: " & estensione)
+            ListBox2.Items.Add("Completed: " & nomefile)
             ' The finished entry is removed so that index 0 is always the next link. save.txt is
             ' then rewritten with only the remaining entries, so a resume starts from the next
             ' file.
@@ -251,7 +251,7 @@ Public Class Download_Manager
             ' starts the next download.
             WebBrowser1.Navigate(zippy)
         Else
-            ListBox2.Items.Add("Completed: " & estensione)
+            ListBox2.Items.Add("Completed: " & nomefile)
             ListBox2.Items.Add("Completed: ALL IS DONE" & " you can close Download Manager")
             MsgBox("The files are been downloaded")
             Label3.Text = "All is done"
@@ -352,14 +352,14 @@ Public Class Download_Manager
         Label4.Text = e.ProgressPercentage.ToString()
         If My.Settings.destination = "D" Then
 
-            Dim nDI As New IO.FileInfo(Application.StartupPath & "\" & estensione)
+            Dim nDI As New IO.FileInfo(Application.StartupPath & "\" & nomefile)
             ' Shows the bytes on disk in MB to 2 decimals. For example, 5,242,880 bytes shows as
             ' 5.
             BunifuCustomLabel2.Text = Math.Round(nDI.Length / 1048576.0, 2, MidpointRounding.AwayFromZero) & " MB" & " of " & grandezzatot
 
         Else
 
-            Dim nDI As New IO.FileInfo(My.Settings.destination & "\" & estensione)
+            Dim nDI As New IO.FileInfo(My.Settings.destination & "\" & nomefile)
             BunifuCustomLabel2.Text = Math.Round(nDI.Length / 1048576.0, 2, MidpointRounding.AwayFromZero) & " MB" & " of " & grandezzatot
         End If
     End Sub
@@ -375,7 +375,7 @@ Public Class Download_Manager
         End If
         link = transfer.Substring(0, transfer.IndexOf(".com")).Trim & ".com" & bottone.GetAttribute("href")
         grandezzatot = Math.Round(getdownloadsize() / 1048576.0, 2, MidpointRounding.AwayFromZero) & " MB"
-        ' Every element named "description" that holds aVariable overwrites estensione, so the last
+        ' Every element named "description" that holds aVariable overwrites nomefile, so the last
         ' one wins. If there is none, the previous file name is kept.
         For Each item As HtmlElement In WebBrowser1.Document.All.GetElementsByName("description")
 
@@ -387,7 +387,7 @@ Public Class Download_Manager
             ' Locate the starting point of aVariable within the longer string myString.
             pText = InStr(itemvaule, aVariable)
             ' Extract the name from the string.
-            If pText > 0 Then estensione = IO.Path.GetFileName(itemvaule.Substring(pText + aVariable.Length - 1))
+            If pText > 0 Then nomefile = IO.Path.GetFileName(itemvaule.Substring(pText + aVariable.Length - 1))
 
         Next
 
@@ -404,14 +404,14 @@ Public Class Download_Manager
     Sub downloadfile()
 
         ' "D" means the startup folder. Any other value is used as the target folder path. The
-        ' file name is always estensione.
+        ' file name is always nomefile.
         If My.Settings.destination = "D" Then
 
 
-            prova.DownloadFileAsync(New Uri(link), Application.StartupPath & "\" & estensione)
+            prova.DownloadFileAsync(New Uri(link), Application.StartupPath & "\" & nomefile)
         Else
 
-            prova.DownloadFileAsync(New Uri(link), My.Settings.destination & "\" & estensione)
+            prova.DownloadFileAsync(New Uri(link), My.Settings.destination & "\" & nomefile)
         End If
     End Sub
     Private Sub Pausa_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
