@@ -1,5 +1,5 @@
 Public Class Download_Manager
-    Dim WithEvents prova As New System.Net.WebClient
+    Dim WithEvents downloader As New System.Net.WebClient
     Public Declare Function SetProcessWorkingSetSize Lib "kernel32.dll" (ByVal process As IntPtr, ByVal minimumWorkingSetSize As Integer, ByVal maximumWorkingSetSize As Integer) As Integer
     Dim link As String
     Dim browser As New WebBrowser
@@ -50,7 +50,7 @@ Public Class Download_Manager
                 Try
                     If grandezzalistbox = 0 Then
                         Try
-                            prova.CancelAsync()
+                            downloader.CancelAsync()
                             Me.Close()
                         Catch ex As Exception
                         End Try
@@ -72,7 +72,7 @@ Public Class Download_Manager
                                 logwriter.Close()
                                 MsgBox("All is saved!")
                                 Try
-                                    prova.CancelAsync()
+                                    downloader.CancelAsync()
                                     Me.Close()
                                 Catch ex As Exception
                                 End Try
@@ -81,7 +81,7 @@ Public Class Download_Manager
                                 Try
                                     IO.File.Delete(Application.StartupPath & "\save.txt")
                                     IO.File.Delete(Application.StartupPath & "\log.txt")
-                                    prova.CancelAsync()
+                                    downloader.CancelAsync()
                                     Me.Close()
                                 Catch ex As Exception
                                 End Try
@@ -177,7 +177,7 @@ Public Class Download_Manager
         WebBrowser1.Navigate(zippy)
     End Sub
 
-    Private Sub prova_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles prova.DownloadFileCompleted
+    Private Sub downloader_DownloadFileCompleted(ByVal sender As Object, ByVal e As System.ComponentModel.AsyncCompletedEventArgs) Handles downloader.DownloadFileCompleted
         FlushMemory()
         caricato = 0
         ' Disabling and re-enabling the log list forces it to redraw.
@@ -343,7 +343,7 @@ Public Class Download_Manager
             Exit Sub
         End If
     End Sub
-    Private Sub prova_DownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs) Handles prova.DownloadProgressChanged
+    Private Sub downloader_DownloadProgressChanged(ByVal sender As Object, ByVal e As System.Net.DownloadProgressChangedEventArgs) Handles downloader.DownloadProgressChanged
 
         Me.Enabled = True
         BunifuCustomLabel1.Text = "Download Manager"
@@ -408,10 +408,10 @@ Public Class Download_Manager
         If My.Settings.destination = "D" Then
 
 
-            prova.DownloadFileAsync(New Uri(link), Application.StartupPath & "\" & nomefile)
+            downloader.DownloadFileAsync(New Uri(link), Application.StartupPath & "\" & nomefile)
         Else
 
-            prova.DownloadFileAsync(New Uri(link), My.Settings.destination & "\" & nomefile)
+            downloader.DownloadFileAsync(New Uri(link), My.Settings.destination & "\" & nomefile)
         End If
     End Sub
     Private Sub Pausa_Tick(ByVal sender As System.Object, ByVal e As System.EventArgs)
@@ -470,7 +470,7 @@ Public Class Download_Manager
                             ' chiudi must be set before CancelAsync so the completion handler
                             ' closes the form instead of validating the partial file.
                             chiudi = "1"
-                            prova.CancelAsync()
+                            downloader.CancelAsync()
                             Me.Close()
                         Catch ex As Exception
                         End Try
@@ -497,7 +497,7 @@ Public Class Download_Manager
                                 MsgBox("All is saved!")
                                 Try
                                     chiudi = "1"
-                                    prova.CancelAsync()
+                                    downloader.CancelAsync()
                                     Me.Close()
                                 Catch ex As Exception
                                 End Try
@@ -509,7 +509,7 @@ Public Class Download_Manager
                                     ' resume.
                                     IO.File.Delete(Application.StartupPath & "\save.txt")
                                     IO.File.Delete(Application.StartupPath & "\log.txt")
-                                    prova.CancelAsync()
+                                    downloader.CancelAsync()
                                     Me.Close()
                                 Catch ex As Exception
                                 End Try
@@ -533,7 +533,7 @@ Public Class Download_Manager
                     If grandezzalistbox = 0 Then
                         Try
                             chiudi = "1"
-                            prova.CancelAsync()
+                            downloader.CancelAsync()
                             Me.Close()
                         Catch ex As Exception
                         End Try
@@ -556,7 +556,7 @@ Public Class Download_Manager
                                 MsgBox("All is saved!")
                                 Try
                                     chiudi = "1"
-                                    prova.CancelAsync()
+                                    downloader.CancelAsync()
                                     Me.Close()
                                 Catch ex As Exception
                                 End Try
@@ -566,7 +566,7 @@ Public Class Download_Manager
                                     chiudi = "1"
                                     IO.File.Delete(Application.StartupPath & "\save.txt")
                                     IO.File.Delete(Application.StartupPath & "\log.txt")
-                                    prova.CancelAsync()
+                                    downloader.CancelAsync()
                                     Me.Close()
                                 Catch ex As Exception
                                 End Try
@@ -605,7 +605,7 @@ Public Class Download_Manager
         WindowState = FormWindowState.Minimized
     End Sub
 
-    Private Sub prova_DownloadDataCompleted(ByVal sender As Object, ByVal e As System.Net.DownloadDataCompletedEventArgs) Handles prova.DownloadDataCompleted
+    Private Sub downloader_DownloadDataCompleted(ByVal sender As Object, ByVal e As System.Net.DownloadDataCompletedEventArgs) Handles downloader.DownloadDataCompleted
 
     End Sub
     ''' <summary>
