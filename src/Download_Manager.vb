@@ -364,7 +364,6 @@ Public Class Download_Manager
         End If
     End Sub
     Sub download()
-        Dim transfer As String = CStr(zippy)
         ' The file's address is the page link up to ".com" followed by the href of dlbutton, as in
         ' Download_Check.loadfile. A page without dlbutton, such as that of a removed file, has
         ' nothing to download and is retried as a failed download.
@@ -373,28 +372,27 @@ Public Class Download_Manager
             errorfixdownload()
             Exit Sub
         End If
-        link = transfer.Substring(0, transfer.IndexOf(".com")).Trim & ".com" & bottone.GetAttribute("href")
+        link = zippy.Substring(0, zippy.IndexOf(".com")).Trim & ".com" & bottone.GetAttribute("href")
         grandezzatot = Math.Round(getdownloadsize() / 1048576.0, 2, MidpointRounding.AwayFromZero) & " MB"
-        ' Every element named "description" that holds aVariable overwrites nomefile, so the last
+        ' Every element named "description" that holds the prefix overwrites nomefile, so the last
         ' one wins. If there is none, the previous file name is kept.
         For Each item As HtmlElement In WebBrowser1.Document.All.GetElementsByName("description")
 
-            Dim itemvaule As String = item.GetAttribute("content")
+            Dim itemvalue As String = item.GetAttribute("content")
 
-            Dim aVariable As String = "Information about  "
+            Dim prefix As String = "Information about  "
             Dim pText As Integer
 
-            ' Locate the starting point of aVariable within the longer string myString.
-            pText = InStr(itemvaule, aVariable)
+            ' Locate the starting point of prefix within the description.
+            pText = InStr(itemvalue, prefix)
             ' Extract the name from the string.
-            If pText > 0 Then nomefile = IO.Path.GetFileName(itemvaule.Substring(pText + aVariable.Length - 1))
+            If pText > 0 Then nomefile = IO.Path.GetFileName(itemvalue.Substring(pText + prefix.Length - 1))
 
         Next
 
         ' Shows the last URL segment. Only "%20" is decoded, into spaces.
         Label3.Text = link.Substring(link.LastIndexOf("/") + 1)
-        Dim asd As String = Label3.Text.Replace("%20", " ")
-        Label3.Text = asd.ToString
+        Label3.Text = Label3.Text.Replace("%20", " ")
         BunifuCustomLabel1.Text = BunifuCustomLabel1.Text & " - Please wait..."
         ' The form stays disabled until the first progress event enables it again.
         Me.Enabled = False
