@@ -279,13 +279,11 @@ Public Class Download_Check
     Sub loadfile()
         ' The log is disabled while a page is checked and enabled again at the end of salva.
         ListBox2.Enabled = False
-        Dim url As String = zippy
-        Dim x As String = url
-        x = x.Substring(0, x.IndexOf(".com")).Trim
+        Dim sito As String = zippy.Substring(0, zippy.IndexOf(".com")).Trim
         ' A page without an element with id "dlbutton", such as that of a removed file, gives an
         ' empty link, and getdownloadsize then reports -1.
         Dim bottone As HtmlElement = WebBrowser1.Document.GetElementById("dlbutton")
-        link = If(bottone Is Nothing, "", x & ".com" & bottone.GetAttribute("href"))
+        link = If(bottone Is Nothing, "", sito & ".com" & bottone.GetAttribute("href"))
         Dim intWebPageTitlePosition As Integer
         Dim strWebPageTitle As String
         strWebPageTitle = WebBrowser1.DocumentTitle
