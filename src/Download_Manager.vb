@@ -264,11 +264,11 @@ Public Class Download_Manager
                     ' Replaces the home panel content with the integrity check and hides the other
                     ' panels.
                     Form1.FlowLayoutPanelhome.Controls.Clear()
-                    Dim mixer As New multicheck
-                    With mixer
+                    Dim newmulticheck As New multicheck
+                    With newmulticheck
                         .Name = Me.Name
                     End With
-                    Form1.FlowLayoutPanelhome.Controls.Add(mixer)
+                    Form1.FlowLayoutPanelhome.Controls.Add(newmulticheck)
                     Form1.FlowLayoutPanelhome.Visible = True
                     Form1.FlowLayoutPanelpreview.Visible = False
                     Form1.FlowLayoutPanelnuovi.Visible = False

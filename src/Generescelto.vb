@@ -121,14 +121,13 @@ Public Class Generescelto
     ''' </summary>
     Sub loadmore()
 
-        Dim user As New scelta
+        Dim newscelta As New scelta
         ListBox1.SelectedIndex = 0
-        Dim a As String = ListBox1.SelectedItem
-        With user
+        With newscelta
             .Show()
-            .Name = a
+            .Name = ListBox1.SelectedItem
         End With
-        FlowLayoutPanel1.Controls.Add(user)
+        FlowLayoutPanel1.Controls.Add(newscelta)
         ListBox1.Items.Remove(ListBox1.SelectedItem)
         tot = tot - 1
     End Sub

@@ -125,7 +125,7 @@ Public Class genrs
                     .Name = ListBox2.SelectedItem
 
                 End With
-                FlowLayoutPanel1.Controls.Add(CType(nuovo, Control))
+                FlowLayoutPanel1.Controls.Add(nuovo)
                 ListBox2.Items.Remove(ListBox2.SelectedItem)
                 cont = cont - 1
             End If
