@@ -38,9 +38,9 @@ Public Class Genere
         Dim webReq As WebRequest = WebRequest.Create("http://catalog.example/genrs/" + Name.Replace(" ", "%20") + "/nome.txt")
         ' A missing file or an error status raises an exception here, which Genere_Load catches.
         Dim resp As HttpWebResponse = webReq.GetResponse() 'meglio sarebbe prima verificare che il file esiste
-        ' 2)  Create a StreamReader to receive the answer
+        ' Create a StreamReader to receive the answer
         Dim leggi As StreamReader = New StreamReader(resp.GetResponseStream)
-        ' 3)  Read the response  
+        ' Read the response
         Dim cont As String = leggi.ReadToEnd()
         leggi.Close()
         ' The label shows the whole response, including any trailing newline.
@@ -53,9 +53,9 @@ Public Class Genere
 
         Dim webReq As WebRequest = WebRequest.Create("http://catalog.example/genrs/" + Name.Replace(" ", "%20") + "/colore.txt")
         Dim resp As HttpWebResponse = webReq.GetResponse() 'meglio sarebbe prima verificare che il file esiste
-        ' 2)  Create a StreamReader to receive the answer
+        ' Create a StreamReader to receive the answer
         Dim leggi As StreamReader = New StreamReader(resp.GetResponseStream)
-        ' 3)  Read the response  
+        ' Read the response
         Dim colorey As String = leggi.ReadToEnd()
         leggi.Close()
         colorey = Replace(colorey, "#", "")
@@ -101,7 +101,7 @@ Public Class Genere
         Label1.ForeColor = Color.WhiteSmoke
     End Sub
 
-    Private Sub BunifuCustomLabel2_Click_1(sender As Object, e As EventArgs) Handles MyBase.Click
+    Private Sub Genere_Click(sender As Object, e As EventArgs) Handles MyBase.Click
         ' Clearing first keeps only one detail view in the panel. Clear does not dispose the view it
         ' removes, nor its web browser.
         For Each view As Control In Form1.FlowLayoutgenerescelto.Controls.Cast(Of Control).ToArray()
