@@ -102,11 +102,8 @@ Public Class Genere
     End Sub
 
     Private Sub Genere_Click(sender As Object, e As EventArgs) Handles MyBase.Click
-        ' Clearing first keeps only one detail view in the panel. Clear does not dispose the view it
-        ' removes, nor its web browser.
-        For Each view As Control In Form1.FlowLayoutgenerescelto.Controls.Cast(Of Control).ToArray()
-            view.Dispose()
-        Next
+        ' Clearing first keeps only one detail view in the panel.
+        disposecontrols(Form1.FlowLayoutgenerescelto)
         Form1.FlowLayoutgenerescelto.Controls.Clear()
 
         Try
@@ -153,9 +150,7 @@ Public Class Genere
     ''' same steps.
     ''' </summary>
     Private Sub Label1_Click(sender As Object, e As EventArgs) Handles Label1.Click
-        For Each view As Control In Form1.FlowLayoutgenerescelto.Controls.Cast(Of Control).ToArray()
-            view.Dispose()
-        Next
+        disposecontrols(Form1.FlowLayoutgenerescelto)
         Form1.FlowLayoutgenerescelto.Controls.Clear()
 
         Try
@@ -184,9 +179,7 @@ Public Class Genere
     End Sub
 
     Private Sub BunifuGradientPanel1_Click(sender As Object, e As EventArgs) Handles BunifuGradientPanel1.Click
-        For Each view As Control In Form1.FlowLayoutgenerescelto.Controls.Cast(Of Control).ToArray()
-            view.Dispose()
-        Next
+        disposecontrols(Form1.FlowLayoutgenerescelto)
         Form1.FlowLayoutgenerescelto.Controls.Clear()
 
         Try

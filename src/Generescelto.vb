@@ -69,10 +69,7 @@ Public Class Generescelto
         ' While the list is still downloading, its end brings the update, and the WebClient takes
         ' no second download.
         If d.IsBusy Then Exit Sub
-        ' Clear does not dispose the tiles it removes.
-        For Each tile As Control In FlowLayoutPanel1.Controls.Cast(Of Control).ToArray()
-            tile.Dispose()
-        Next
+        disposecontrols(FlowLayoutPanel1)
         FlowLayoutPanel1.Controls.Clear()
         ListBox1.Items.Clear()
         ' Clearing the list and zeroing tot first keeps tot equal to the item count, since the

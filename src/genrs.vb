@@ -75,10 +75,7 @@ Public Class genrs
         ' While the list is still downloading, its end brings the update, and the WebClient takes
         ' no second download.
         If d.IsBusy Then Exit Sub
-        ' Clear does not dispose the tiles it removes.
-        For Each tile As Control In FlowLayoutPanel1.Controls.Cast(Of Control).ToArray()
-            tile.Dispose()
-        Next
+        disposecontrols(FlowLayoutPanel1)
         FlowLayoutPanel1.Controls.Clear()
         carica()
 
